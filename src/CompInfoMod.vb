@@ -124,6 +124,7 @@ Module CompInfoMod
                     End If
                 End If
                 itm.ImageIndex = 7
+                Sysinfo.lvDrives.Items.Add(itm)
             End If
         Next
         Sysinfo.rtbCompInfo.Visible = True
@@ -137,8 +138,10 @@ Module CompInfoMod
         ' Only the first instance is read. Win32_OperatingSystem describes the running system.
         enumbastructure.MoveNext()
         processcode = FormatNumber(enumbastructure.Current.Properties("FreePhysicalMemory").Value.ToString, 0)
-        itm.Text = FormatNumber(enumbastructure.Current.Properties("FreePhysicalMemory").Value.ToString, 0) & " MB"
-        itm.SubItems.Add(FormatNumber(enumbastructure.Current.Properties("TotalVisibleMemorySize").Value.ToString, 0) & " MB")
+        ' WMI gives both sizes in kilobytes.
+        itm.Text = FormatNumber(enumbastructure.Current.Properties("FreePhysicalMemory").Value / 1024, 0) & " MB"
+        itm.SubItems.Add(FormatNumber(enumbastructure.Current.Properties("TotalVisibleMemorySize").Value / 1024, 0) & " MB")
+        Sysinfo.lvMemory.Items.Add(itm)
     End Sub
     Sub WriteCompInfo(ByVal FileLoc As String)
         Dim VBClasses() As String = {"Win32_Processor", "Win32_Keyboard", "Win32_PointingDevice", "Win32_CDROMDrive", "Win32_DiskDrive", _

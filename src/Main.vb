@@ -154,7 +154,7 @@ Partial Public Class Main
     ''' The ANSI entry point is used. A Nothing root path empties the recycle bin on every drive.
     ''' The return value is an HRESULT, and 0 means success.
     ''' </summary>
-    Private Declare Function SHEmptyRecycleBin Lib "shell32.dll" Alias "SHEmptyRecycleBinA" (ByVal hWnd As Integer, ByVal pszRootPath As String, ByVal dwFlags As Integer) As Integer
+    Private Declare Function SHEmptyRecycleBin Lib "shell32.dll" Alias "SHEmptyRecycleBinA" (ByVal hWnd As Integer, <MarshalAs(UnmanagedType.LPStr)> ByVal pszRootPath As String, ByVal dwFlags As Integer) As Integer
     Private Declare Function SHUpdateRecycleBinIcon Lib "shell32.dll" () As Integer
     ''' <summary>
     ''' The index is the restore point's sequence number, not its position in a list. A return of 0
@@ -187,5 +187,144 @@ Partial Public Class Main
     <DllImport("shell32.dll")> _
     Public Shared Function SHGetSpecialFolderPath(ByVal hwndOwner As IntPtr, <Out()> ByVal strPath As StringBuilder, ByVal nFolder As Int32, ByVal fCreate As Boolean) As Boolean
     End Function
+
+    Private Sub Main_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        getrestorepoints()
+    End Sub
+
+    Private Sub FormMenu_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles FormMenu.MouseDown
+        drag = True
+        mousex = Windows.Forms.Cursor.Position.X - Me.Left
+        mousey = Windows.Forms.Cursor.Position.Y - Me.Top
+    End Sub
+    Private Sub FormMenu_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles FormMenu.MouseMove
+        If drag Then
+            Me.Top = Windows.Forms.Cursor.Position.Y - mousey
+            Me.Left = Windows.Forms.Cursor.Position.X - mousex
+        End If
+    End Sub
+    Private Sub FormMenu_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles FormMenu.MouseUp
+        drag = False
+    End Sub
+
+    Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click
+        Me.Hide()
+        NotifyIcon1.Visible = True
+    End Sub
+
+    Private Sub OpenToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OpenToolStripMenuItem.Click
+        Me.Show()
+        Me.WindowState = FormWindowState.Normal
+        NotifyIcon1.Visible = False
+    End Sub
+
+    Private Sub CloseToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CloseToolStripMenuItem.Click, Button10.Click
+        Me.Close()
+    End Sub
+
+    Sub showtab(ByVal tab As Panel)
+        For Each page As Panel In {scantab, scannertab, restoretab, toolboxtab}
+            page.Visible = page Is tab
+        Next
+    End Sub
+
+    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
+        showtab(scantab)
+    End Sub
+
+    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
+        showtab(restoretab)
+    End Sub
+
+    Private Sub Button9_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button9.Click
+        showtab(toolboxtab)
+    End Sub
+
+    Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
+        showtab(scannertab)
+        If isscanning Then Exit Sub
+        Label21.Text = "Scanning..."
+        scanthread = New Thread(AddressOf scan)
+        scanthread.IsBackground = True
+        scanthread.Start()
+    End Sub
+
+    ' Counts the files in the folders that cleanerengine deletes whole.
+    Sub scan()
+        isscanning = True
+        problems = 0
+        mb = 0
+        scannerlist.Clear()
+        bytelist.Clear()
+        watch.Restart()
+        Dim shellfolders = My.Computer.Registry.CurrentUser.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Explorer\Shell Folders")
+        For Each folder As String In {shellfolders.GetValue("Cookies"), shellfolders.GetValue("history"), shellfolders.GetValue("recent"), shellfolders.GetValue("cache"), My.Computer.FileSystem.SpecialDirectories.Temp}
+            If Directory.Exists(folder) Then
+                For Each found In Directory.GetFiles(folder, "*", SearchOption.AllDirectories)
+                    Dim size As Long = New FileInfo(found).Length
+                    scannerlist.Add(found)
+                    bytelist.Add(size)
+                    problems += 1
+                    mb += size / 1048576
+                Next
+            End If
+        Next
+        watch.Stop()
+        Me.Invoke(Sub()
+                      Label21.Text = "Scan complete"
+                      Label18.Text = "Files found: " & problems
+                      Label17.Text = "Size: " & FormatNumber(mb, 2) & " MB"
+                      Label15.Text = "Time: " & FormatNumber(watch.Elapsed.TotalSeconds, 2) & " s"
+                  End Sub)
+        isscanning = False
+    End Sub
+
+    Private Sub Button6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button6.Click
+        Label21.Text = "Cleaning..."
+        cleanwork = New Thread(AddressOf clean)
+        cleanwork.IsBackground = True
+        cleanwork.Start()
+    End Sub
+
+    Sub clean()
+        cleanerengine.DelCookies()
+        cleanerengine.delFireFox()
+        cleanerengine.DelGoogleChrome()
+        cleanerengine.DelHistory()
+        cleanerengine.DelRecent()
+        cleanerengine.DelTemp()
+        cleanerengine.DelTemporaryFiles()
+        SHEmptyRecycleBin(0, Nothing, SHERB_NOCONFIRMATION Or SHERB_NOPROGRESSUI Or SHERB_NOSOUND)
+        SHUpdateRecycleBinIcon()
+        scan()
+    End Sub
+
+    Sub getrestorepoints()
+        lvSystemRestorePoints.Items.Clear()
+        For Each point As ManagementObject In New ManagementObjectSearcher("root\default", "SELECT * FROM SystemRestore").Get()
+            Dim itm As ListViewItem = lvSystemRestorePoints.Items.Add(point("SequenceNumber").ToString)
+            itm.SubItems.Add(point("Description").ToString)
+            itm.SubItems.Add(point("RestorePointType").ToString)
+            itm.SubItems.Add(point("CreationTime").ToString)
+        Next
+    End Sub
+
+    Private Sub Button5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button5.Click
+        getrestorepoints()
+    End Sub
+
+    Private Sub Button7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button7.Click
+        If lvSystemRestorePoints.SelectedItems.Count > 0 Then
+            If SRRemoveRestorePoint(CInt(lvSystemRestorePoints.SelectedItems(0).Text)) = 0 Then getrestorepoints()
+        End If
+    End Sub
+
+    Private Sub Panel20_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Panel20.Click, Label33.Click
+        Smanager.Show()
+    End Sub
+
+    Private Sub Panel13_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Panel13.Click, Label27.Click
+        Sysinfo.Show()
+    End Sub
 
 End Class

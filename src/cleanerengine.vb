@@ -23,7 +23,7 @@ Public Class cleanerengine
                 For Each subDir In My.Computer.FileSystem.GetDirectories(profileDir)
                     ' Matches subfolders whose names start with "Cach" in that exact case, such as
                     ' "Cache" and "Cache2", directly under the current folder.
-                    If subDir.StartsWith(profileDir + "\Cach") Then
+                    If subDir.StartsWith(profileDir + IO.Path.DirectorySeparatorChar + "Cach") Then
                         For Each cacheFile In My.Computer.FileSystem.GetFiles(subDir, FileIO.SearchOption.SearchAllSubDirectories)
                             ' Only files are removed; the cache folders themselves stay.
                             Call My.Computer.FileSystem.DeleteFile(cacheFile)
@@ -54,14 +54,14 @@ Public Class cleanerengine
             For Each profileDir In My.Computer.FileSystem.GetDirectories(localAppData + "\Google\Chrome", FileIO.SearchOption.SearchAllSubDirectories)
                 '=============================Delete Cache==============================
                 For Each subDir In My.Computer.FileSystem.GetDirectories(profileDir)
-                    If subDir.StartsWith(profileDir + "\Cach") Then
+                    If subDir.StartsWith(profileDir + IO.Path.DirectorySeparatorChar + "Cach") Then
                         For Each cacheFile In My.Computer.FileSystem.GetFiles(subDir, FileIO.SearchOption.SearchAllSubDirectories)
                             Call My.Computer.FileSystem.DeleteFile(cacheFile)
                         Next
                     End If
                     ' A separate test is needed because "\Media Cache" does not begin with
                     ' "\Cach".
-                    If subDir.StartsWith(profileDir + "\Media Cach") Then
+                    If subDir.StartsWith(profileDir + IO.Path.DirectorySeparatorChar + "Media Cach") Then
                         For Each cacheFile In My.Computer.FileSystem.GetFiles(subDir, FileIO.SearchOption.SearchAllSubDirectories)
                             Call My.Computer.FileSystem.DeleteFile(cacheFile)
                         Next
