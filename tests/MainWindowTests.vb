@@ -15,9 +15,10 @@ Public Class MainWindowTests
     Public Sub NavigationTrayDragAndClose()
         Dim window = ShowMain()
         Dim pages = {window.scantab, window.restoretab, window.toolboxtab}
-        For Each nav In {window.Button1, window.Button2, window.Button9}
-            nav.PerformClick()
-            Dim shown = pages(Array.IndexOf({window.Button1, window.Button2, window.Button9}, nav))
+        Dim navs = {window.Button1, window.Button2, window.Button9}
+        For i = 0 To navs.Length - 1
+            navs(i).PerformClick()
+            Dim shown = pages(i)
             Assert.All(pages.Concat({window.scannertab}), Sub(page) Assert.Equal(page Is shown, page.Visible))
         Next
 
