@@ -86,42 +86,21 @@ Module CompInfoMod
                 itm.Text = di.Name
                 itm.SubItems.Add(di.DriveFormat)
                 itm.SubItems.Add(di.VolumeLabel)
-                U = FormatNumber(di.TotalSize, 0)
-                ' Units are decimal, not binary. From 1,000,000,000 bytes the leading digit group
-                ' is labelled GB, below that MB. Example: 524,288,000 gives "524 MB".
+                ' Units are decimal, not binary. From 1,000,000,000 bytes the size is given in whole
+                ' GB, below that in whole MB. Example: 524,288,000 gives "524 MB", 80,026,361,856
+                ' gives "80 GB", and 1,000,204,886,016 gives "1000 GB".
                 If di.TotalSize >= 1000000000 Then
-                    ' FormatNumber groups digits with the current culture's separator, and this
-                    ' test assumes a comma. A comma third means the leading group has two digits.
-                    ' Example: 80,026,361,856 bytes gives "80 GB", and 250,059,350,016 gives "250
-                    ' GB".
-                    If Right(Left(U, 3), 1) = "," Then
-                        itm.SubItems.Add(Left(Microsoft.VisualBasic.FormatNumber(di.TotalSize, 0), 2) & " GB")
-                    Else
-                        itm.SubItems.Add(Left(Microsoft.VisualBasic.FormatNumber(di.TotalSize, 0), 3) & " GB")
-                    End If
+                    itm.SubItems.Add(di.TotalSize \ 1000000000 & " GB")
                 Else
-                    If Right(Left(U, 3), 1) = "," Then
-                        itm.SubItems.Add(Left(Microsoft.VisualBasic.FormatNumber(di.TotalSize, 0), 2) & " MB")
-                    Else
-                        itm.SubItems.Add(Left(Microsoft.VisualBasic.FormatNumber(di.TotalSize, 0), 3) & " MB")
-                    End If
+                    itm.SubItems.Add(di.TotalSize \ 1000000 & " MB")
                 End If
-                U = FormatNumber(di.TotalFreeSpace, 0)
                 If di.TotalFreeSpace >= 1000000000 Then
-                    If Right(Left(U, 3), 1) = "," Then
-                        ' Both sizes are Long, and / on them yields Double, so the ratio is not
-                        ' truncated. Math.Round with no mode rounds halves to even. Example:
-                        ' 40,000,000,000 free of 250,000,000,000 gives "40 GB   16 %".
-                        itm.SubItems.Add(Left(Microsoft.VisualBasic.FormatNumber(di.TotalFreeSpace, 0), 2) & " GB   " & Math.Round(di.TotalFreeSpace / di.TotalSize * 100) & " %")
-                    Else
-                        itm.SubItems.Add(Left(Microsoft.VisualBasic.FormatNumber(di.TotalFreeSpace, 0), 3) & " GB   " & Math.Round(di.TotalFreeSpace / di.TotalSize * 100) & " %")
-                    End If
+                    ' Both sizes are Long, and / on them yields Double, so the ratio is not
+                    ' truncated. Math.Round with no mode rounds halves to even. Example:
+                    ' 40,000,000,000 free of 250,000,000,000 gives "40 GB   16 %".
+                    itm.SubItems.Add(di.TotalFreeSpace \ 1000000000 & " GB   " & Math.Round(di.TotalFreeSpace / di.TotalSize * 100) & " %")
                 Else
-                    If Right(Left(U, 3), 1) = "," Then
-                        itm.SubItems.Add(Left(Microsoft.VisualBasic.FormatNumber(di.TotalFreeSpace, 0), 2) & " MB   " & Math.Round(di.TotalFreeSpace / di.TotalSize * 100) & " %")
-                    Else
-                        itm.SubItems.Add(Left(Microsoft.VisualBasic.FormatNumber(di.TotalFreeSpace, 0), 3) & " MB   " & Math.Round(di.TotalFreeSpace / di.TotalSize * 100) & " %")
-                    End If
+                    itm.SubItems.Add(di.TotalFreeSpace \ 1000000 & " MB   " & Math.Round(di.TotalFreeSpace / di.TotalSize * 100) & " %")
                 End If
                 itm.ImageIndex = 7
                 Sysinfo.lvDrives.Items.Add(itm)
@@ -166,35 +145,19 @@ Module CompInfoMod
         TW.WriteLine("==================")
         For Each di As DriveInfo In My.Computer.FileSystem.Drives
             ' The report takes only fixed drives, so removable drives listed on screen do not
-            ' appear in the file.
-            If di.DriveType = DriveType.Fixed Then
-                Dim U1 As String = FormatNumber(di.TotalSize, 0)
+            ' appear in the file. As on screen, a drive that is not ready is skipped.
+            If di.DriveType = DriveType.Fixed And di.IsReady = True Then
+                Dim U1 As String
                 If di.TotalSize >= 1000000000 Then
-                    If Right(Left(U1, 3), 1) = "," Then
-                        U1 = Left(Microsoft.VisualBasic.FormatNumber(di.TotalSize, 0), 2) & " GB"
-                    Else
-                        U1 = Left(Microsoft.VisualBasic.FormatNumber(di.TotalSize, 0), 3) & " GB"
-                    End If
+                    U1 = di.TotalSize \ 1000000000 & " GB"
                 Else
-                    If Right(Left(U1, 3), 1) = "," Then
-                        U1 = Left(Microsoft.VisualBasic.FormatNumber(di.TotalSize, 0), 2) & " MB"
-                    Else
-                        U1 = Left(Microsoft.VisualBasic.FormatNumber(di.TotalSize, 0), 3) & " MB"
-                    End If
+                    U1 = di.TotalSize \ 1000000 & " MB"
                 End If
-                Dim U2 As String = FormatNumber(di.TotalFreeSpace, 0)
+                Dim U2 As String
                 If di.TotalFreeSpace >= 1000000000 Then
-                    If Right(Left(U2, 3), 1) = "," Then
-                        U2 = Left(Microsoft.VisualBasic.FormatNumber(di.TotalFreeSpace, 0), 2) & " GB   " & Math.Round(di.TotalFreeSpace / di.TotalSize * 100) & " %"
-                    Else
-                        U2 = Left(Microsoft.VisualBasic.FormatNumber(di.TotalFreeSpace, 0), 3) & " GB   " & Math.Round(di.TotalFreeSpace / di.TotalSize * 100) & " %"
-                    End If
+                    U2 = di.TotalFreeSpace \ 1000000000 & " GB   " & Math.Round(di.TotalFreeSpace / di.TotalSize * 100) & " %"
                 Else
-                    If Right(Left(U2, 3), 1) = "," Then
-                        U2 = Left(Microsoft.VisualBasic.FormatNumber(di.TotalFreeSpace, 0), 2) & " MB   " & Math.Round(di.TotalFreeSpace / di.TotalSize * 100) & " %"
-                    Else
-                        U2 = Left(Microsoft.VisualBasic.FormatNumber(di.TotalFreeSpace, 0), 3) & " MB   " & Math.Round(di.TotalFreeSpace / di.TotalSize * 100) & " %"
-                    End If
+                    U2 = di.TotalFreeSpace \ 1000000 & " MB   " & Math.Round(di.TotalFreeSpace / di.TotalSize * 100) & " %"
                 End If
                 TW.WriteLine(di.Name & "     " & _
                     di.DriveFormat & "     " & _

@@ -249,7 +249,7 @@ Partial Public Class Main
         scanthread.Start()
     End Sub
 
-    ' Counts the files in the folders that cleanerengine deletes whole.
+    ' Counts the files in the folders that cleanerengine empties.
     Sub scan()
         isscanning = True
         problems = 0

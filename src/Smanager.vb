@@ -43,6 +43,7 @@ Public Class Smanager
 
             ' Column 1 holds the status text that the context menu reads to choose Start or Stop.
             lsi.SubItems.Add(serv(cc).Status.ToString)
+            serv(cc).Dispose()
 
         Next
 
@@ -88,11 +89,14 @@ Public Class Smanager
                         If x.Text = servic(cc).DisplayName Then
                             If servic(cc).Status = ServiceProcess.ServiceControllerStatus.Stopped Then
                                 ' Start is not awaited and the list is not reloaded, so the status
-                                ' column is stale until Refresh.
+                                ' column is stale until Refresh. A failure to start is shown.
+                                Err.Clear()
                                 servic(cc).Start()
+                                If Err.Number <> 0 Then MsgBox(Err.Description)
 
                             End If
                         End If
+                        servic(cc).Dispose()
 
                     Next
 
@@ -115,10 +119,13 @@ Public Class Smanager
 
                         If x.Text = servic(cc).DisplayName Then
                             If servic(cc).CanStop Then
+                                Err.Clear()
                                 servic(cc).Stop()
+                                If Err.Number <> 0 Then MsgBox(Err.Description)
 
                             End If
                         End If
+                        servic(cc).Dispose()
 
                     Next
 

@@ -5,16 +5,15 @@ Public Class cleanerengine
     Public Shared Sub DelCookies()
         Try
             Dim key As String = My.Computer.Registry.CurrentUser.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Explorer\Shell Folders", True).GetValue("Cookies")
-            ' Recursive delete removes the folder itself as well as its contents.
-            IO.Directory.Delete(key, True)
+            DelContents(key)
         Catch ex As Exception
 
         End Try
     End Sub
 
     Public Shared Sub delFireFox()
-        ' The first file that fails to delete, for example one locked by a running browser, ends
-        ' the whole method and leaves the rest untouched.
+        ' A file that fails to delete, for example one locked by a running browser, is left and
+        ' the rest still go.
         Try
             Dim localAppData As String = My.Computer.Registry.CurrentUser.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Explorer\Shell Folders", True).GetValue("Local AppData")
             ' Searching all subdirectories makes every nested folder a candidate parent, so cache
@@ -26,7 +25,11 @@ Public Class cleanerengine
                     If subDir.StartsWith(profileDir + IO.Path.DirectorySeparatorChar + "Cach") Then
                         For Each cacheFile In My.Computer.FileSystem.GetFiles(subDir, FileIO.SearchOption.SearchAllSubDirectories)
                             ' Only files are removed; the cache folders themselves stay.
-                            Call My.Computer.FileSystem.DeleteFile(cacheFile)
+                            Try
+                                Call My.Computer.FileSystem.DeleteFile(cacheFile)
+                            Catch ex As Exception
+
+                            End Try
                         Next
                     End If
                 Next
@@ -48,7 +51,11 @@ Public Class cleanerengine
                     cokd.Name = "History" Or _
                     cokd.Name = "Last Session" Or _
                     cokd.Name = "Visited Links" Then
-                    My.Computer.FileSystem.DeleteFile(cokd.FullName)
+                    Try
+                        My.Computer.FileSystem.DeleteFile(cokd.FullName)
+                    Catch ex As Exception
+
+                    End Try
                 End If
             Next
             For Each profileDir In My.Computer.FileSystem.GetDirectories(localAppData + "\Google\Chrome", FileIO.SearchOption.SearchAllSubDirectories)
@@ -56,14 +63,22 @@ Public Class cleanerengine
                 For Each subDir In My.Computer.FileSystem.GetDirectories(profileDir)
                     If subDir.StartsWith(profileDir + IO.Path.DirectorySeparatorChar + "Cach") Then
                         For Each cacheFile In My.Computer.FileSystem.GetFiles(subDir, FileIO.SearchOption.SearchAllSubDirectories)
-                            Call My.Computer.FileSystem.DeleteFile(cacheFile)
+                            Try
+                                Call My.Computer.FileSystem.DeleteFile(cacheFile)
+                            Catch ex As Exception
+
+                            End Try
                         Next
                     End If
                     ' A separate test is needed because "\Media Cache" does not begin with
                     ' "\Cach".
                     If subDir.StartsWith(profileDir + IO.Path.DirectorySeparatorChar + "Media Cach") Then
                         For Each cacheFile In My.Computer.FileSystem.GetFiles(subDir, FileIO.SearchOption.SearchAllSubDirectories)
-                            Call My.Computer.FileSystem.DeleteFile(cacheFile)
+                            Try
+                                Call My.Computer.FileSystem.DeleteFile(cacheFile)
+                            Catch ex As Exception
+
+                            End Try
                         Next
                     End If
                 Next
@@ -79,7 +94,7 @@ Public Class cleanerengine
         Try
             ' Registry value names are not case-sensitive, so "history" finds "History".
             Dim key As String = My.Computer.Registry.CurrentUser.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Explorer\Shell Folders", True).GetValue("history")
-            IO.Directory.Delete(key, True)
+            DelContents(key)
         Catch ex As Exception
 
         End Try
@@ -88,7 +103,7 @@ Public Class cleanerengine
     Public Shared Sub DelRecent()
         Try
             Dim key As String = My.Computer.Registry.CurrentUser.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Explorer\Shell Folders", True).GetValue("recent")
-            IO.Directory.Delete(key, True)
+            DelContents(key)
         Catch ex As Exception
 
         End Try
@@ -96,8 +111,7 @@ Public Class cleanerengine
 
     Public Shared Sub DelTemp()
         Try
-            ' This removes the user's Temp folder itself, not just its contents.
-            My.Computer.FileSystem.DeleteDirectory(My.Computer.FileSystem.SpecialDirectories.Temp, FileIO.DeleteDirectoryOption.DeleteAllContents)
+            DelContents(My.Computer.FileSystem.SpecialDirectories.Temp)
         Catch ex As Exception
 
         End Try
@@ -106,10 +120,22 @@ Public Class cleanerengine
     Public Shared Sub DelTemporaryFiles()
         Try
             Dim key As String = My.Computer.Registry.CurrentUser.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Explorer\Shell Folders", True).GetValue("cache")
-            IO.Directory.Delete(key, True)
+            DelContents(key)
         Catch ex As Exception
 
         End Try
+    End Sub
+
+    ' Deletes what the folder holds but keeps the folder itself. An entry that fails to delete,
+    ' such as a file in use, is left and the rest still go.
+    Private Shared Sub DelContents(ByVal folder As String)
+        For Each entry In IO.Directory.GetFileSystemEntries(folder)
+            Try
+                If IO.Directory.Exists(entry) Then IO.Directory.Delete(entry, True) Else IO.File.Delete(entry)
+            Catch ex As Exception
+
+            End Try
+        Next
     End Sub
 
 End Class

@@ -14,6 +14,7 @@ Namespace Global.System.ServiceProcess
     End Enum
 
     Public Class ServiceController
+        Inherits ComponentModel.Component
         Private ReadOnly serviceName As String
         Public ReadOnly Property DisplayName As String
         Public ReadOnly Property Status As ServiceControllerStatus

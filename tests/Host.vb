@@ -4,7 +4,7 @@ Imports Microsoft.Win32
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
 ' The scratch Windows host that the tests run on, made as stubs/start.sh makes it. .ci/run points
-' HOME and TMPDIR at a scratch folder, since Clean deletes the Temp folder and the profile's folders.
+' HOME and TMPDIR at a scratch folder, since Clean empties the Temp folder and the profile's folders.
 Module Host
     Public ReadOnly Home As String = Environment.GetEnvironmentVariable("HOME")
     Public ReadOnly Profile As String = Path.Combine(Home, ".winhost", "profile")

@@ -1,4 +1,4 @@
-' Jobs 3 and 4: Scan counts the junk in the folders that Clean deletes whole; Clean deletes it.
+' Jobs 3 and 4: Scan counts the junk in the folders that Clean empties; Clean deletes it.
 Public Class ScanCleanTests
 
     <Fact>
@@ -23,7 +23,7 @@ Public Class ScanCleanTests
     Public Sub CleanDeletesTheJunkKeepsTheRestEmptiesTheTrashAndScansAgain()
         MakeProfile()
         Dim junk = {MakeFile("Cookies/a.txt"), MakeFile("History/b.dat"), MakeFile("Recent/c.lnk"), MakeFile("Temporary Internet Files/d.bin"),
-                    MakeFile(Path.Combine(Path.GetTempPath(), "e.tmp")),
+                    MakeFile(Path.Combine(Path.GetTempPath(), "e.tmp")), MakeFile(Path.Combine(Path.GetTempPath(), "sub/f.tmp")),
                     MakeFile("AppData/Local/Mozilla/Firefox/Profiles/x.default/Cache2/entries/f"),
                     MakeFile("AppData/Local/Google/Chrome/User Data/Default/Cache/data_0"),
                     MakeFile("AppData/Local/Google/Chrome/User Data/Default/Media Cache/m_0")}
@@ -37,7 +37,7 @@ Public Class ScanCleanTests
         Dim window = ShowMain()
         window.Button3.PerformClick()
         PumpUntil(Function() window.Label21.Text = "Scan complete")
-        Assert.Equal("Files found: 5", window.Label18.Text)
+        Assert.Equal("Files found: 6", window.Label18.Text)
         window.Button6.PerformClick()
         PumpUntil(Function() window.Label21.Text = "Scan complete")
         window.Close()
@@ -47,7 +47,7 @@ Public Class ScanCleanTests
         Assert.Empty(Directory.GetFileSystemEntries(Path.Combine(trash, "files")))
         Assert.Empty(Directory.GetFileSystemEntries(Path.Combine(trash, "info")))
         Assert.Equal("Files found: 0", window.Label18.Text)
-        Directory.CreateDirectory(Path.GetTempPath())
+        Assert.True(Directory.Exists(Path.GetTempPath()), "Clean keeps the Temp folder")
     End Sub
 
 End Class
