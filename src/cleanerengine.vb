@@ -4,8 +4,8 @@ Public Class cleanerengine
 
     Public Shared Sub DelCookies()
         Try
-            Dim key As String = My.Computer.Registry.CurrentUser.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Explorer\Shell Folders", True).GetValue("Cookies")
-            DelContents(key)
+            Dim folder As String = My.Computer.Registry.CurrentUser.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Explorer\Shell Folders", True).GetValue("Cookies")
+            DelContents(folder)
         Catch ex As Exception
 
         End Try
@@ -43,16 +43,16 @@ Public Class cleanerengine
         Try
             Dim localAppData As String = My.Computer.Registry.CurrentUser.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Explorer\Shell Folders", True).GetValue("Local AppData")
             '=========================Delete Cookies================================
-            Dim cookies As New IO.DirectoryInfo(localAppData + "\Google\Chrome")
-            Dim cook As IO.FileInfo() = cookies.GetFiles("*.*", IO.SearchOption.AllDirectories)
-            For Each cokd As IO.FileInfo In cook
+            Dim chromeDir As New IO.DirectoryInfo(localAppData + "\Google\Chrome")
+            Dim chromeFiles As IO.FileInfo() = chromeDir.GetFiles("*.*", IO.SearchOption.AllDirectories)
+            For Each chromeFile As IO.FileInfo In chromeFiles
                 ' Names must match exactly, so files such as "Cookies-journal" are kept.
-                If cokd.Name = "Cookies" Or _
-                    cokd.Name = "History" Or _
-                    cokd.Name = "Last Session" Or _
-                    cokd.Name = "Visited Links" Then
+                If chromeFile.Name = "Cookies" Or _
+                    chromeFile.Name = "History" Or _
+                    chromeFile.Name = "Last Session" Or _
+                    chromeFile.Name = "Visited Links" Then
                     Try
-                        My.Computer.FileSystem.DeleteFile(cokd.FullName)
+                        My.Computer.FileSystem.DeleteFile(chromeFile.FullName)
                     Catch ex As Exception
 
                     End Try
@@ -93,8 +93,8 @@ Public Class cleanerengine
     Public Shared Sub DelHistory()
         Try
             ' Registry value names are not case-sensitive, so "history" finds "History".
-            Dim key As String = My.Computer.Registry.CurrentUser.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Explorer\Shell Folders", True).GetValue("history")
-            DelContents(key)
+            Dim folder As String = My.Computer.Registry.CurrentUser.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Explorer\Shell Folders", True).GetValue("history")
+            DelContents(folder)
         Catch ex As Exception
 
         End Try
@@ -102,8 +102,8 @@ Public Class cleanerengine
 
     Public Shared Sub DelRecent()
         Try
-            Dim key As String = My.Computer.Registry.CurrentUser.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Explorer\Shell Folders", True).GetValue("recent")
-            DelContents(key)
+            Dim folder As String = My.Computer.Registry.CurrentUser.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Explorer\Shell Folders", True).GetValue("recent")
+            DelContents(folder)
         Catch ex As Exception
 
         End Try
@@ -119,8 +119,8 @@ Public Class cleanerengine
 
     Public Shared Sub DelTemporaryFiles()
         Try
-            Dim key As String = My.Computer.Registry.CurrentUser.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Explorer\Shell Folders", True).GetValue("cache")
-            DelContents(key)
+            Dim folder As String = My.Computer.Registry.CurrentUser.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Explorer\Shell Folders", True).GetValue("cache")
+            DelContents(folder)
         Catch ex As Exception
 
         End Try
