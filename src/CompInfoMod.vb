@@ -7,7 +7,7 @@ Module CompInfoMod
     Sub GetCompInfo()
         ' This list and the one in WriteCompInfo set the section order on screen and in the
         ' report. Both must be edited together for the two outputs to match.
-        Dim VBClasses() As String = {"Win32_Processor", "Win32_Keyboard", "Win32_PointingDevice", "Win32_CDROMDrive", "Win32_DiskDrive", _
+        Dim wmiClasses() As String = {"Win32_Processor", "Win32_Keyboard", "Win32_PointingDevice", "Win32_CDROMDrive", "Win32_DiskDrive", _
                        "Win32_FloppyDrive", "Win32_TapeDrive", "Win32_1394Controller", "Win32_BIOS", _
                        "Win32_FloppyController", "Win32_IDEController", "Win32_InfraredDevice", "Win32_ParallelPort", _
                        "Win32_PCMCIAController", "Win32_SCSIController", "Win32_SerialPort", "Win32_SMBIOSMemory", _
@@ -26,26 +26,26 @@ Module CompInfoMod
             .Clear()
         End With
         Dim i As Integer
-        Dim U As String
-        For i = 0 To VBClasses.Length - 1
+        Dim heading As String
+        For i = 0 To wmiClasses.Length - 1
             ' The heading is the class name without its "Win32_" prefix. The same string is
             ' compared with "Processor" and "BIOS" below, so changing this stripping silences
             ' those detail blocks.
-            U = VBClasses(i).Replace("Win32_", "")
+            heading = wmiClasses(i).Replace("Win32_", "")
             ' Each append reassigns the whole Text, so the box is rebuilt from the full string on
             ' every line.
-            Sysinfo.rtbCompInfo.Text = Sysinfo.rtbCompInfo.Text & U & vbLf & "==================" & vbLf
+            Sysinfo.rtbCompInfo.Text = Sysinfo.rtbCompInfo.Text & heading & vbLf & "==================" & vbLf
             ' One query per class. A class with no instances on this machine leaves just its
             ' heading and separator.
-            Dim snpShtMult = New ManagementObjectSearcher("Select * from " & VBClasses(i))
-            For Each manObj As ManagementObject In snpShtMult.Get()
+            Dim searcher = New ManagementObjectSearcher("Select * from " & wmiClasses(i))
+            For Each manObj As ManagementObject In searcher.Get()
                 ' Once this runs, it stays in force for the rest of the procedure. Any failing
                 ' statement is skipped whole, for example ToString on a property WMI returns as
                 ' Nothing. So one missing field drops the entire processor or BIOS block, not just
                 ' that field.
                 On Error Resume Next
                 Sysinfo.rtbCompInfo.Text = Sysinfo.rtbCompInfo.Text & "     " & manObj("Caption").ToString & vbLf
-                If U = "Processor" Then
+                If heading = "Processor" Then
                     Sysinfo.rtbCompInfo.Text = Sysinfo.rtbCompInfo.Text & "        Speed: " & manObj("CurrentClockSpeed").ToString & " MHz" & vbLf & _
                         "        Descr.: " & manObj("Description").ToString & vbLf & _
                         "        ID: " & manObj("DeviceID").ToString & vbLf & _
@@ -68,7 +68,7 @@ Module CompInfoMod
                             Sysinfo.rtbCompInfo.Text = Sysinfo.rtbCompInfo.Text & "        Type: Math Processor" & vbLf
                     End Select
                 End If
-                If U = "BIOS" Then
+                If heading = "BIOS" Then
                     Sysinfo.rtbCompInfo.Text = Sysinfo.rtbCompInfo.Text & "        Descr.: " & manObj("Description").ToString & vbLf & _
                         "        Manuf.: " & manObj("Manufacturer").ToString & vbLf & _
                         "        BIOS: " & manObj("SMBIOSBIOSVersion").ToString & vbLf & _
@@ -112,18 +112,18 @@ Module CompInfoMod
         Dim processcode As String
         Dim winclass = New ManagementClass("Win32_OperatingSystem")
         Dim objCollection As ManagementObjectCollection = winclass.GetInstances
-        Dim enumbastructure As ManagementObjectCollection.ManagementObjectEnumerator = objCollection.GetEnumerator
+        Dim enumerator As ManagementObjectCollection.ManagementObjectEnumerator = objCollection.GetEnumerator
         Dim itm As New ListViewItem
         ' Only the first instance is read. Win32_OperatingSystem describes the running system.
-        enumbastructure.MoveNext()
-        processcode = FormatNumber(enumbastructure.Current.Properties("FreePhysicalMemory").Value.ToString, 0)
+        enumerator.MoveNext()
+        processcode = FormatNumber(enumerator.Current.Properties("FreePhysicalMemory").Value.ToString, 0)
         ' WMI gives both sizes in kilobytes.
-        itm.Text = FormatNumber(enumbastructure.Current.Properties("FreePhysicalMemory").Value / 1024, 0) & " MB"
-        itm.SubItems.Add(FormatNumber(enumbastructure.Current.Properties("TotalVisibleMemorySize").Value / 1024, 0) & " MB")
+        itm.Text = FormatNumber(enumerator.Current.Properties("FreePhysicalMemory").Value / 1024, 0) & " MB"
+        itm.SubItems.Add(FormatNumber(enumerator.Current.Properties("TotalVisibleMemorySize").Value / 1024, 0) & " MB")
         Sysinfo.lvMemory.Items.Add(itm)
     End Sub
     Sub WriteCompInfo(ByVal FileLoc As String)
-        Dim VBClasses() As String = {"Win32_Processor", "Win32_Keyboard", "Win32_PointingDevice", "Win32_CDROMDrive", "Win32_DiskDrive", _
+        Dim wmiClasses() As String = {"Win32_Processor", "Win32_Keyboard", "Win32_PointingDevice", "Win32_CDROMDrive", "Win32_DiskDrive", _
                                    "Win32_FloppyDrive", "Win32_TapeDrive", "Win32_1394Controller", "Win32_BIOS", _
                                    "Win32_FloppyController", "Win32_IDEController", "Win32_InfraredDevice", "Win32_ParallelPort", _
                                    "Win32_PCMCIAController", "Win32_SCSIController", "Win32_SerialPort", "Win32_SMBIOSMemory", _
@@ -147,40 +147,40 @@ Module CompInfoMod
             ' The report takes only fixed drives, so removable drives listed on screen do not
             ' appear in the file. As on screen, a drive that is not ready is skipped.
             If di.DriveType = DriveType.Fixed And di.IsReady = True Then
-                Dim U1 As String
+                Dim totalSpace As String
                 If di.TotalSize >= 1000000000 Then
-                    U1 = di.TotalSize \ 1000000000 & " GB"
+                    totalSpace = di.TotalSize \ 1000000000 & " GB"
                 Else
-                    U1 = di.TotalSize \ 1000000 & " MB"
+                    totalSpace = di.TotalSize \ 1000000 & " MB"
                 End If
-                Dim U2 As String
+                Dim freeSpace As String
                 If di.TotalFreeSpace >= 1000000000 Then
-                    U2 = di.TotalFreeSpace \ 1000000000 & " GB   " & Math.Round(di.TotalFreeSpace / di.TotalSize * 100) & " %"
+                    freeSpace = di.TotalFreeSpace \ 1000000000 & " GB   " & Math.Round(di.TotalFreeSpace / di.TotalSize * 100) & " %"
                 Else
-                    U2 = di.TotalFreeSpace \ 1000000 & " MB   " & Math.Round(di.TotalFreeSpace / di.TotalSize * 100) & " %"
+                    freeSpace = di.TotalFreeSpace \ 1000000 & " MB   " & Math.Round(di.TotalFreeSpace / di.TotalSize * 100) & " %"
                 End If
                 TW.WriteLine(di.Name & "     " & _
                     di.DriveFormat & "     " & _
                     di.VolumeLabel & "     " & _
-                    "Total Space - " & U1 & "     Free Sapce - " & U2)
+                    "Total Space - " & totalSpace & "     Free Sapce - " & freeSpace)
             End If
         Next
         ' In the report the drive section comes before the WMI classes, the reverse of the
         ' on-screen order.
         TW.WriteLine()
         Dim i As Integer
-        Dim U As String
-        For i = 0 To VBClasses.Length - 1
-            U = VBClasses(i).Replace("Win32_", "")
-            TW.WriteLine(U)
+        Dim heading As String
+        For i = 0 To wmiClasses.Length - 1
+            heading = wmiClasses(i).Replace("Win32_", "")
+            TW.WriteLine(heading)
             TW.WriteLine("==================")
             ' Same query and formatting as GetCompInfo, written line by line instead of
             ' concatenated, so a failing field here skips only its own line.
-            Dim snpShtMult = New ManagementObjectSearcher("Select * from " & VBClasses(i))
-            For Each manObj As ManagementObject In snpShtMult.Get()
+            Dim searcher = New ManagementObjectSearcher("Select * from " & wmiClasses(i))
+            For Each manObj As ManagementObject In searcher.Get()
                 On Error Resume Next
                 TW.WriteLine("     " & manObj("Caption").ToString)
-                If U = "Processor" Then
+                If heading = "Processor" Then
                     TW.WriteLine("        Speed: " & manObj("CurrentClockSpeed").ToString & " MHz")
                     TW.WriteLine("        Descr.: " & manObj("Description").ToString)
                     TW.WriteLine("        ID: " & manObj("DeviceID").ToString)
@@ -201,7 +201,7 @@ Module CompInfoMod
                             TW.WriteLine("        Type: Math Processor")
                     End Select
                 End If
-                If U = "BIOS" Then
+                If heading = "BIOS" Then
                     TW.WriteLine("        Descr.: " & manObj("Description").ToString)
                     TW.WriteLine("        Manuf.: " & manObj("Manufacturer").ToString)
                     TW.WriteLine("        BIOS: " & manObj("SMBIOSBIOSVersion").ToString)
