@@ -58,13 +58,13 @@ Module CompInfoMod
                     ' ProcessorType is compared as text against "1" to "4". Any other value adds
                     ' no Type line.
                     Select Case manObj("ProcessorType").ToString
-                        Case CStr(1)
+                        Case "1"
                             Sysinfo.rtbCompInfo.Text = Sysinfo.rtbCompInfo.Text & "        Type: Other" & vbLf
-                        Case CStr(2)
+                        Case "2"
                             Sysinfo.rtbCompInfo.Text = Sysinfo.rtbCompInfo.Text & "        Type: Unknown" & vbLf
-                        Case CStr(3)
+                        Case "3"
                             Sysinfo.rtbCompInfo.Text = Sysinfo.rtbCompInfo.Text & "        Type: Central Processor" & vbLf
-                        Case CStr(4)
+                        Case "4"
                             Sysinfo.rtbCompInfo.Text = Sysinfo.rtbCompInfo.Text & "        Type: Math Processor" & vbLf
                     End Select
                 End If
@@ -109,14 +109,12 @@ Module CompInfoMod
         Sysinfo.rtbCompInfo.Visible = True
     End Sub
     Sub meminfo()
-        Dim processcode As String
         Dim winclass = New ManagementClass("Win32_OperatingSystem")
         Dim objCollection As ManagementObjectCollection = winclass.GetInstances
         Dim enumerator As ManagementObjectCollection.ManagementObjectEnumerator = objCollection.GetEnumerator
         Dim itm As New ListViewItem
         ' Only the first instance is read. Win32_OperatingSystem describes the running system.
         enumerator.MoveNext()
-        processcode = FormatNumber(enumerator.Current.Properties("FreePhysicalMemory").Value.ToString, 0)
         ' WMI gives both sizes in kilobytes.
         itm.Text = FormatNumber(enumerator.Current.Properties("FreePhysicalMemory").Value / 1024, 0) & " MB"
         itm.SubItems.Add(FormatNumber(enumerator.Current.Properties("TotalVisibleMemorySize").Value / 1024, 0) & " MB")
@@ -191,13 +189,13 @@ Module CompInfoMod
                     TW.WriteLine("        Socket: " & manObj("SocketDesignation").ToString)
                     TW.WriteLine("        Status: " & manObj("Status").ToString)
                     Select Case manObj("ProcessorType").ToString
-                        Case CStr(1)
+                        Case "1"
                             TW.WriteLine("        Type: Other")
-                        Case CStr(2)
+                        Case "2"
                             TW.WriteLine("        Type: Unknown")
-                        Case CStr(3)
+                        Case "3"
                             TW.WriteLine("        Type: Central Processor")
-                        Case CStr(4)
+                        Case "4"
                             TW.WriteLine("        Type: Math Processor")
                     End Select
                 End If
