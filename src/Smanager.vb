@@ -31,19 +31,19 @@ Public Class Smanager
         ' Clear first so a Refresh replaces the rows instead of appending duplicates.
         ListView1.Items.Clear()
         On Error Resume Next
-        Dim serv() As ServiceProcess.ServiceController
+        Dim services() As ServiceProcess.ServiceController
         Dim lsi As ListViewItem
         Dim cc As Integer
-        serv = ServiceProcess.ServiceController.GetServices
+        services = ServiceProcess.ServiceController.GetServices
 
-        For cc = 0 To serv.Length - 1
+        For cc = 0 To services.Length - 1
 
 
-            lsi = ListView1.Items.Add(serv(cc).DisplayName)
+            lsi = ListView1.Items.Add(services(cc).DisplayName)
 
             ' Column 1 holds the status text that the context menu reads to choose Start or Stop.
-            lsi.SubItems.Add(serv(cc).Status.ToString)
-            serv(cc).Dispose()
+            lsi.SubItems.Add(services(cc).Status.ToString)
+            services(cc).Dispose()
 
         Next
 
@@ -72,7 +72,7 @@ Public Class Smanager
             If StopToolStripMenuItem.Text = "Start" Then
 
                 Dim x As ListViewItem
-                Dim servic() As ServiceProcess.ServiceController
+                Dim services() As ServiceProcess.ServiceController
                 Dim cc As Integer
 
                 For Each x In ListView1.SelectedItems
@@ -80,23 +80,23 @@ Public Class Smanager
                     On Error Resume Next
                     ' The services are fetched again here so the status check uses the current
                     ' state, not the listed one.
-                    servic = ServiceProcess.ServiceController.GetServices
+                    services = ServiceProcess.ServiceController.GetServices
 
-                    For cc = 0 To servic.Length - 1
+                    For cc = 0 To services.Length - 1
 
                         ' Rows are matched by display name, so every service with that name is
                         ' acted on.
-                        If x.Text = servic(cc).DisplayName Then
-                            If servic(cc).Status = ServiceProcess.ServiceControllerStatus.Stopped Then
+                        If x.Text = services(cc).DisplayName Then
+                            If services(cc).Status = ServiceProcess.ServiceControllerStatus.Stopped Then
                                 ' Start is not awaited and the list is not reloaded, so the status
                                 ' column is stale until Refresh. A failure to start is shown.
                                 Err.Clear()
-                                servic(cc).Start()
+                                services(cc).Start()
                                 If Err.Number <> 0 Then MsgBox(Err.Description)
 
                             End If
                         End If
-                        servic(cc).Dispose()
+                        services(cc).Dispose()
 
                     Next
 
@@ -106,26 +106,26 @@ Public Class Smanager
             Else
 
                 Dim x As ListViewItem
-                Dim servic() As ServiceProcess.ServiceController
+                Dim services() As ServiceProcess.ServiceController
                 Dim cc As Integer
 
                 For Each x In ListView1.SelectedItems
 
                
                     On Error Resume Next
-                    servic = ServiceProcess.ServiceController.GetServices
+                    services = ServiceProcess.ServiceController.GetServices
 
-                    For cc = 0 To servic.Length - 1
+                    For cc = 0 To services.Length - 1
 
-                        If x.Text = servic(cc).DisplayName Then
-                            If servic(cc).CanStop Then
+                        If x.Text = services(cc).DisplayName Then
+                            If services(cc).CanStop Then
                                 Err.Clear()
-                                servic(cc).Stop()
+                                services(cc).Stop()
                                 If Err.Number <> 0 Then MsgBox(Err.Description)
 
                             End If
                         End If
-                        servic(cc).Dispose()
+                        services(cc).Dispose()
 
                     Next
 
