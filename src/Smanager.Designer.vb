@@ -25,8 +25,8 @@ Partial Class Smanager
         Me.components = New System.ComponentModel.Container()
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(Smanager))
         Me.ListView1 = New System.Windows.Forms.ListView()
-        Me.ColumnHeaderFileName = New System.Windows.Forms.ColumnHeader()
-        Me.ColumnHeaderPublisher = New System.Windows.Forms.ColumnHeader()
+        Me.ColumnHeaderServiceName = New System.Windows.Forms.ColumnHeader()
+        Me.ColumnHeaderStatus = New System.Windows.Forms.ColumnHeader()
         Me.ContextMenuStrip1 = New System.Windows.Forms.ContextMenuStrip(Me.components)
         Me.StopToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStripSeparator1 = New System.Windows.Forms.ToolStripSeparator()
@@ -42,7 +42,7 @@ Partial Class Smanager
         '
         'ListView1
         '
-        Me.ListView1.Columns.AddRange(New System.Windows.Forms.ColumnHeader() {Me.ColumnHeaderFileName, Me.ColumnHeaderPublisher})
+        Me.ListView1.Columns.AddRange(New System.Windows.Forms.ColumnHeader() {Me.ColumnHeaderServiceName, Me.ColumnHeaderStatus})
         Me.ListView1.ContextMenuStrip = Me.ContextMenuStrip1
         Me.ListView1.Font = New System.Drawing.Font("Microsoft Sans Serif", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.ListView1.FullRowSelect = True
@@ -57,15 +57,15 @@ Partial Class Smanager
         Me.ListView1.UseCompatibleStateImageBehavior = False
         Me.ListView1.View = System.Windows.Forms.View.Details
         '
-        'ColumnHeaderFileName
+        'ColumnHeaderServiceName
         '
-        Me.ColumnHeaderFileName.Text = "Service Name"
-        Me.ColumnHeaderFileName.Width = 428
+        Me.ColumnHeaderServiceName.Text = "Service Name"
+        Me.ColumnHeaderServiceName.Width = 428
         '
-        'ColumnHeaderPublisher
+        'ColumnHeaderStatus
         '
-        Me.ColumnHeaderPublisher.Text = "Status"
-        Me.ColumnHeaderPublisher.Width = 147
+        Me.ColumnHeaderStatus.Text = "Status"
+        Me.ColumnHeaderStatus.Width = 147
         '
         'ContextMenuStrip1
         '
@@ -173,8 +173,8 @@ Partial Class Smanager
 
     End Sub
     Friend WithEvents ListView1 As System.Windows.Forms.ListView
-    Friend WithEvents ColumnHeaderFileName As System.Windows.Forms.ColumnHeader
-    Friend WithEvents ColumnHeaderPublisher As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeaderServiceName As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeaderStatus As System.Windows.Forms.ColumnHeader
     Friend WithEvents FormMenu As System.Windows.Forms.Panel
     Friend WithEvents Button15 As System.Windows.Forms.Button
     Friend WithEvents Label5 As System.Windows.Forms.Label
