@@ -1,4 +1,4 @@
-' Jobs 1 and 2: the start and the main window.
+' The start and the main window.
 Public Class MainWindowTests
 
     <Fact>

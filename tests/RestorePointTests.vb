@@ -1,4 +1,4 @@
-' Job 5: the restore points from WMI, and Remove through SRRemoveRestorePoint.
+' The restore points from WMI, and Remove through SRRemoveRestorePoint.
 Public Class RestorePointTests
 
     <Fact>

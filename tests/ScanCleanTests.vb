@@ -1,4 +1,4 @@
-' Jobs 3 and 4: Scan counts the junk in the folders that Clean empties; Clean deletes it.
+' Scan counts the junk in the folders that Clean empties; Clean deletes it.
 Public Class ScanCleanTests
 
     <Fact>

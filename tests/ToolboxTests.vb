@@ -1,4 +1,4 @@
-' Jobs 6 and 7: the Toolbox tiles open the Service Manager and System Information windows.
+' The Toolbox tiles open the Service Manager and System Information windows.
 Public Class ToolboxTests
 
     <Fact>
